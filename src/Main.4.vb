@@ -1,0 +1,654 @@
+Imports System.Threading
+Imports System.ComponentModel
+Imports System.Net.Sockets
+Imports System.Net
+Imports System.Text
+
+Partial Public Class Main
+    Inherits System.Windows.Forms.Form
+
+    Private Connected As Boolean
+    Private IPQualalio As String
+    Private IPQualalioNew As String
+    Private QualalioFound As Boolean
+
+    Friend WithEvents mtbIPQualalio As System.Windows.Forms.MaskedTextBox
+
+    ''' <summary>
+    ''' Each index covers four LEDs: index n shows LEDs 4n+1 to 4n+4. LEDBlockSet is LEDCmd followed
+    ''' by the index and "]". For example, index 2 gives LEDCmd &amp; "2]" and labels LEDs 9 to 12.
+    ''' </summary>
+    Private Sub cbLEDBlock_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbLEDBlock.SelectedIndexChanged
+        Dim NexiaSystemstr As String
+        NexiaSystemstr = cbLEDBlock.SelectedIndex.ToString
+        LEDBlockSet = LEDCmd + NexiaSystemstr + "]"
+
+        Select Case cbLEDBlock.SelectedIndex
+            Case 0
+                lbLED1.Text = "ARVIGOnLED1"
+                lbLED2.Text = "ARVIGOnLED2"
+                lbLED3.Text = "ARVIGOnLED3"
+                lbLED4.Text = "ARVIGOnLED4"
+            Case 1
+                lbLED1.Text = "ARVIGOnLED5"
+                lbLED2.Text = "ARVIGOnLED6"
+                lbLED3.Text = "ARVIGOnLED7"
+                lbLED4.Text = "ARVIGOnLED8"
+            Case 2
+                lbLED1.Text = "ARVIGOnLED9"
+                lbLED2.Text = "ARVIGOnLED10"
+                lbLED3.Text = "ARVIGOnLED11"
+                lbLED4.Text = "ARVIGOnLED12"
+            Case 3
+                lbLED1.Text = "ARVIGOnLED13"
+                lbLED2.Text = "ARVIGOnLED14"
+                lbLED3.Text = "ARVIGOnLED15"
+                lbLED4.Text = "ARVIGOnLED16"
+            Case 4
+                lbLED1.Text = "ARVIGOnLED17"
+                lbLED2.Text = "ARVIGOnLED18"
+                lbLED3.Text = "ARVIGOnLED19"
+                lbLED4.Text = "ARVIGOnLED20"
+            Case 5
+                lbLED1.Text = "ARVIGOnLED21"
+                lbLED2.Text = "ARVIGOnLED22"
+                lbLED3.Text = "ARVIGOnLED23"
+                lbLED4.Text = "ARVIGOnLED24"
+            Case 6
+                lbLED1.Text = "ARVIGOnLED25"
+                lbLED2.Text = "ARVIGOnLED26"
+                lbLED3.Text = "ARVIGOnLED27"
+                lbLED4.Text = "ARVIGOnLED28"
+            Case 7
+                lbLED1.Text = "ARVIGOnLED29"
+                lbLED2.Text = "ARVIGOnLED30"
+                lbLED3.Text = "ARVIGOnLED31"
+                lbLED4.Text = "ARVIGOnLED32"
+            Case 8
+                lbLED1.Text = "ARVIGOnLED33"
+                lbLED2.Text = "ARVIGOnLED34"
+                lbLED3.Text = "ARVIGOnLED35"
+                lbLED4.Text = "ARVIGOnLED36"
+            Case 9
+                lbLED1.Text = "ARVIGOnLED37"
+                lbLED2.Text = "ARVIGOnLED38"
+                lbLED3.Text = "ARVIGOnLED39"
+                lbLED4.Text = "ARVIGOnLED40"
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Index 0 copies DSPTesiraSet into DSPSystemSet and hides the Nexia controls. Index 1 shows
+    ''' those controls and resets cbNexiaSystem to its first entry, without touching DSPSystemSet
+    ''' here. Any other index changes nothing.
+    ''' </summary>
+    Private Sub cbBiampDSP_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbBiampDSP.SelectedIndexChanged
+        If cbBiampDSP.SelectedIndex = 0 Then
+            DSPSystemSet = DSPTesiraSet
+            cbNexiaSystem.Visible = False
+            lbNexiaInfo1.Visible = False
+            lbNexiaInfo2.Visible = False
+            lbNexiaSystem.Visible = False
+            Nexia = False
+        ElseIf cbBiampDSP.SelectedIndex = 1 Then
+            cbNexiaSystem.Visible = True
+            cbNexiaSystem.SelectedIndex = 0
+            lbNexiaInfo1.Visible = True
+            lbNexiaInfo2.Visible = True
+            lbNexiaSystem.Visible = True
+            Nexia = True
+        End If
+    End Sub
+
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        If FontDialog1.ShowDialog = DialogResult.OK Then
+            Me.Font = FontDialog1.Font
+        End If
+    End Sub
+
+    Function IsValidIPAddress(ByVal strIPAddress As String) As Boolean
+        On Error GoTo E_NotValid
+        Dim strArray As Object
+        Dim lngIndex As Long
+        Dim lngCount As Long
+        IsValidIPAddress = False
+        strArray = Split(strIPAddress, ".")
+
+        If IsArray(strArray) Then
+            ' A part that CByte cannot convert raises an error. The error jumps to E_NotValid
+            ' while the result is still False.
+            For lngIndex = LBound(strArray) To UBound(strArray)
+                lngCount = lngCount + 1
+                strArray(lngIndex) = CByte(strArray(lngIndex))
+            Next
+            '4 Elemente müssen es sein
+            IsValidIPAddress = (lngCount = 4)
+            If IsValidIPAddress = True Then
+                ' After the loop each element holds a Byte, so these comparisons are numeric.
+                If strArray(0) = 255 Then IsValidIPAddress = False
+                If strArray(0) = 0 Then IsValidIPAddress = False
+            End If
+        End If
+E_NotValid:
+        If IsValidIPAddress = False Then
+            MsgBox("IP address is not valid!", MsgBoxStyle.Critical, "IP not valid")
+        End If
+
+    End Function
+
+    Function IPmodify(ByVal IPaddress As String) As String
+        Dim Strings(3) As String
+        Dim Numbers(3) As Integer
+        Dim Temp As String
+        Strings = Split(IPaddress, ".", , CompareMethod.Binary)
+
+        For Indexcount As Integer = 0 To 3
+            Numbers(Indexcount) = Strings(Indexcount)
+        Next
+        Temp = Convert.ToString(Numbers(0)) & "." & Convert.ToString(Numbers(1)) & "." & Convert.ToString(Numbers(2)) & "." & Convert.ToString(Numbers(3))
+
+        Return Temp
+    End Function
+
+    ''' <summary>
+    ''' The panel set button needs both the current and the new address to be complete. The DSP set
+    ''' button needs the current address and the new DSP address. An invalid entry clears the box.
+    ''' </summary>
+    Private Sub mtbIPQualalio_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPQualalio.KeyUp
+        If mtbIPQualalio.MaskCompleted Then
+            IPvalid = IsValidIPAddress(mtbIPQualalio.Text)
+            If IPvalid = False Then
+                mtbIPQualalio.Text = ""
+                btnSetIPQualalio.Enabled = False
+                btnSetIPDSPnew.Enabled = False
+            Else
+                IPQualalio = IPmodify(mtbIPQualalio.Text)
+                If mtbIPQualalioNew.MaskCompleted Then
+                    btnSetIPQualalio.Enabled = True
+                Else
+                    btnSetIPQualalio.Enabled = False
+                End If
+                If mtbIPDSPNew.MaskCompleted Then
+                    btnSetIPDSPnew.Enabled = True
+                Else
+                    btnSetIPDSPnew.Enabled = False
+                End If
+            End If
+        Else
+            btnSetIPQualalio.Enabled = False
+            btnSetIPDSPnew.Enabled = False
+        End If
+    End Sub
+
+    Private Sub mtbIPQualalioNew_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPQualalioNew.KeyUp
+        If mtbIPQualalioNew.MaskCompleted Then
+            IPvalid = IsValidIPAddress(mtbIPQualalioNew.Text)
+            If IPvalid = False Then
+                mtbIPQualalioNew.Text = ""
+                btnSetIPQualalio.Enabled = False
+            Else
+                IPQualalioNew = IPmodify(mtbIPQualalioNew.Text)
+                If mtbIPQualalio.MaskCompleted Then
+                    btnSetIPQualalio.Enabled = True
+                Else
+                    btnSetIPQualalio.Enabled = False
+                End If
+            End If
+        Else
+            btnSetIPQualalio.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A valid address alone does not enable the button. QualalioFound must also be True.
+    ''' </summary>
+    Private Sub mtbIPDSPNew_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPDSPNew.KeyUp
+        If mtbIPDSPNew.MaskCompleted Then
+            IPvalid = IsValidIPAddress(mtbIPDSPNew.Text)
+            If IPvalid = False Then
+                mtbIPDSPNew.Text = ""
+                btnSetIPDSPnew.Enabled = False
+            Else
+                IPDSP = IPmodify(mtbIPDSPNew.Text)
+                If QualalioFound Then
+                    btnSetIPDSPnew.Enabled = True
+                Else
+                    btnSetIPDSPnew.Enabled = False
+                End If
+            End If
+        Else
+            btnSetIPDSPnew.Enabled = False
+        End If
+    End Sub
+
+    Private Sub mtbIPxPicoNew_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPxPicoNew.KeyUp
+        If mtbIPxPicoNew.MaskCompleted Then
+            IPvalid = IsValidIPAddress(mtbIPxPicoNew.Text)
+            If IPvalid = False Then
+                mtbIPxPicoNew.Text = ""
+                btnSetxPicoIP.Enabled = False
+            Else
+                IPXPico = IPmodify(mtbIPxPicoNew.Text)
+                If QualalioFound Then
+                    btnSetxPicoIP.Enabled = True
+                Else
+                    btnSetxPicoIP.Enabled = False
+                End If
+            End If
+        Else
+            btnSetxPicoIP.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Drives the panel's text menu on port 9999. It sends "0", then the four parts of the new
+    ''' address, each ending in CR. It then sends thirteen bare CRs and finally "9". Each line is
+    ''' taken as the answer to the prompt that is current at that moment, so the order and count
+    ''' must stay in step with the panel's prompts.
+    ''' </summary>
+    Private Sub btnSetIPQualalio_Click(sender As System.Object, e As System.EventArgs) Handles btnSetIPQualalio.Click
+        Dim Strings(3) As String
+        Try
+            Strings = Split(IPQualalioNew, ".", , CompareMethod.Binary)
+
+            Connect(IPQualalio, "9999")
+            SendCr9999()
+
+            Command = "0" & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            ' Waits 200 ms, then drains whatever has arrived. returndata keeps only the text of
+            ' the last Receive, and anything that arrives after the drain is seen only by the next
+            ' step.
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i As Int32 = 0 To 10000
+                    ' The values 255 and 251 are the Telnet IAC and WILL bytes, and 0, 1 and 3
+                    ' appear in option negotiation. Replacing them with spaces keeps the text box
+                    ' readable.
+                    If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            AppendRichTextBoxes(RichTextBox1, returndata)
+            Command = Strings(0) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i As Int32 = 0 To 10000
+                    If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            AppendRichTextBoxes(RichTextBox1, returndata)
+            Command = Strings(1) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i As Int32 = 0 To 10000
+                    If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            AppendRichTextBoxes(RichTextBox1, returndata)
+            Command = Strings(2) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i As Int32 = 0 To 10000
+                    If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            AppendRichTextBoxes(RichTextBox1, returndata)
+            Command = Strings(3) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i As Int32 = 0 To 10000
+                    If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            AppendRichTextBoxes(RichTextBox1, returndata)
+            ' These empty answers move through the remaining prompts before "9" is sent. Changing
+            ' the count changes which prompt receives "9".
+            For i As Int32 = 1 To 13
+                SendCr9999()
+            Next
+            Command = "9" & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i As Int32 = 0 To 10000
+                    If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            AppendRichTextBoxes(RichTextBox1, returndata)
+            IPQualalio = IPQualalioNew
+            Strings = Split(IPQualalio, ".", , CompareMethod.Binary)
+            Dim k As Integer = 0
+            Dim len As Integer
+            Do While k <= 3
+                len = Strings(k).Length
+                If len < 2 Then
+                    Strings(k) = "00" & Strings(k)
+                ElseIf len < 3 Then
+                    Strings(k) = "0" & Strings(k)
+                End If
+                k = k + 1
+            Loop
+            mtbIPQualalio.Text = Strings(0) + Strings(1) + Strings(2) + Strings(3)
+            tnSocket.Close()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Uses the same menu as the panel address change, starting with "1". It records the current
+    ''' remote address from the reply. It then sends eight bare CRs, the four parts of IPDSP,
+    ''' TCPPort, six bare CRs and "9". It returns True only when no exception occurred along the
+    ''' way.
+    ''' </summary>
+    Function setnewDSPIP()
+        Dim Strings(3) As String
+        Dim i As Integer
+
+        DeactivateButtons()
+        Try
+
+            Strings = Split(IPDSP, ".", , CompareMethod.Binary)
+
+            Connect(IPQualalio, "9999")
+
+            SendCr9999()
+            Thread.Sleep(200)
+            Command = "1" & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(300)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i4 As Int32 = 0 To 10000
+                    If (inStream(i4) = 0 Or inStream(i4) = 1 Or inStream(i4) = 3 Or inStream(i4) = 255 Or inStream(i4) = 251) Then inStream(i4) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            'IP Address Return sucht
+            Dim t As Integer = InStr(returndata, "Remote IP Adr: ")
+            ' The old address is read only while IPDSPchanged is False, so IPDSPSetold keeps the
+            ' address from before the first change.
+            If IPDSPchanged = False Then
+                IPDSPSetold = returndata.Substring(t + 14, returndata.IndexOf(", P")).Trim
+                IPDSPSetold = IPDSPSetold.Split(",")(0) ''get first item from split
+            End If
+            ' Eight empty answers reach the prompt for the first address part. The count has to
+            ' match the panel's prompt order.
+            For i = 1 To 8
+                SendCr9999()
+            Next
+            Command = Strings(0) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i1 As Int32 = 0 To 10000
+                    If (inStream(i1) = 0 Or inStream(i1) = 1 Or inStream(i1) = 3 Or inStream(i1) = 255 Or inStream(i1) = 251) Then inStream(i1) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            Command = Strings(1) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i2 As Int32 = 0 To 10000
+                    If (inStream(i2) = 0 Or inStream(i2) = 1 Or inStream(i2) = 3 Or inStream(i2) = 255 Or inStream(i2) = 251) Then inStream(i2) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            Command = Strings(2) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i3 As Int32 = 0 To 10000
+                    If (inStream(i3) = 0 Or inStream(i3) = 1 Or inStream(i3) = 3 Or inStream(i3) = 255 Or inStream(i3) = 251) Then inStream(i3) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            Command = Strings(3) & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i4 As Int32 = 0 To 10000
+                    If (inStream(i4) = 0 Or inStream(i4) = 1 Or inStream(i4) = 3 Or inStream(i4) = 255 Or inStream(i4) = 251) Then inStream(i4) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            Command = TCPPort & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i5 As Int32 = 0 To 10000
+                    If (inStream(i5) = 0 Or inStream(i5) = 1 Or inStream(i5) = 3 Or inStream(i5) = 255 Or inStream(i5) = 251) Then inStream(i5) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+
+            For i = 1 To 6
+                SendCr9999()
+            Next
+            Command = "9" & Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i6 As Int32 = 0 To 10000
+                    If (inStream(i6) = 0 Or inStream(i6) = 1 Or inStream(i6) = 3 Or inStream(i6) = 255 Or inStream(i6) = 251) Then inStream(i6) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+
+            If tnSocket.Connected Then
+                Thread.Sleep(1)
+            End If
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+
+
+    End Function
+
+    ''' <summary>
+    ''' DoEvents repaints the cleared boxes before the worker starts. btnSearchQualalio is disabled
+    ''' during the work. RunWorkerAsync throws if BWSetDSPIP is already busy.
+    ''' </summary>
+    Private Sub btnSetIPDSPnew_Click(sender As System.Object, e As System.EventArgs) Handles btnSetIPDSPnew.Click
+        AppendTextBoxes(tbIPDSPSet, "")
+        AppendTextBoxes(tbTCPDSPSet, "")
+        Application.DoEvents()
+        btnSearchQualalio.Enabled = False
+        Timer3.Enabled = True
+        BWSetDSPIP.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Sends one empty answer, waits 200 ms, then drains and shows the reply. Failures are ignored,
+    ''' so the loops that call this keep their count.
+    ''' </summary>
+    Private Sub SendCr9999()
+        Try
+            Command = Chr(13)
+            SendBytes = Encoding.ASCII.GetBytes(Command)
+            tnSocket.Send(SendBytes, SendBytes.Length, 0)
+            Thread.Sleep(200)
+            returndata = ""
+            While tnSocket.Available > 0
+                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                For i As Int32 = 0 To 10000
+                    If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
+                Next
+                returndata = Encoding.ASCII.GetString(inStream)
+            End While
+            AppendRichTextBoxes(RichTextBox1, returndata)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Retries until a TCP connection succeeds, with a new socket on every attempt and no pause
+    ''' between failed attempts. Only SocketException is retried. A bad address or port text from
+    ''' Parse or CInt propagates to the caller.
+    ''' </summary>
+    Sub Connect(ByVal IP As String, ByVal Port As String)
+        Dim numIP As String = ""
+        Dim numPort As String = ""
+        numIP = IP
+        numPort = Port
+        Dim receiveMessage As String = String.Empty
+        Dim counter As Integer = 0
+        Do While True
+            remoteIPAddress = System.Net.IPAddress.Parse(numIP.Trim)
+            ep = New System.Net.IPEndPoint(remoteIPAddress, CInt(numPort.Trim))
+            tnSocket = New System.Net.Sockets.Socket(AddressFamily.InterNetwork, SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
+            ' Every Receive asks for ReceiveBufferSize bytes, and the cleanup loops write up to
+            ' index 10000. inStream must therefore hold at least 10001 elements before any drain
+            ' runs.
+            tnSocket.ReceiveBufferSize = 8196
+            Try
+                If Not tnSocket.Connected Then
+                    tnSocket.Connect(ep)
+                    ' The one-second pause after connecting lets the panel's greeting arrive, and
+                    ' the first drain then picks it up.
+                    Thread.Sleep(1000)
+                End If
+            Catch ex As SocketException
+                Continue Do
+            End Try
+            Exit Do
+        Loop
+    End Sub
+
+    Private Sub btnGetSettings_Click(sender As System.Object, e As System.EventArgs) Handles btnGetSettings.Click
+        btnConnect.Enabled = False
+        btnDisconnect.Enabled = False
+        btnSearchQualalio.Enabled = False
+        btnIdentify.Enabled = False
+
+        DeactivateButtons()
+        Timer2.Enabled = True
+        BWClient.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Each pass starts TcpListener23, accepts one connection, and stops the listener again in
+    ''' Finally. The loop ends when SettingAuswerten accepts the reply. A refused reply makes the
+    ''' loop wait for the panel's next connection.
+    ''' </summary>
+    Private Sub BWClient_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BWClient.DoWork
+        Dim port As Int32 = 10007
+        Dim bytes(99999) As Byte
+        Dim data As String = Nothing
+        Dim client As System.Net.Sockets.TcpClient
+        Dim localAddr As System.Net.IPAddress
+        Dim stream As System.Net.Sockets.NetworkStream
+        Dim host As String
+        Dim SettingsOK As Boolean
+        Dim ipFromClient As String
+
+        host = System.Net.Dns.GetHostName()
+        localAddr = System.Net.IPAddress.Parse(IP)
+        Do
+            TcpListener23.Start()
+            client = TcpListener23.AcceptTcpClient()
+            stream = client.GetStream()
+            stream.Flush()
+            If client.Connected Then
+                ipFromClient = ""
+                ipFromClient = client.Client.RemoteEndPoint.ToString()
+                Dim strTemp As Integer = InStr(ipFromClient, ":", CompareMethod.Binary)
+                ipFromClient = ipFromClient.Substring(0, strTemp - 1)
+                ' This is an exact string comparison. The endpoint text has no leading zeros, so
+                ' IPQualalio must be in the form IPmodify produces.
+                If IPQualalio <> ipFromClient Then
+                    MsgBox("The wrong QUALALIO is connected! Please reconfigure the QUALALIO with the IP " & ipFromClient & "! Always click on disconnect before removing the QUALALIO!", MsgBoxStyle.Critical, "Wrong QUALALIO connected!")
+                    TcpListener23.Stop()
+                    BWClient.CancelAsync()
+                    client.Close()
+                    Exit Sub
+                End If
+                Try
+                    ' GetAll is sent as the request. After 500 ms, one Read takes whatever has
+                    ' arrived, up to 100000 bytes.
+                    Dim msg As Byte() = System.Text.Encoding.ASCII.GetBytes(GetAll)
+                    stream.Write(msg, 0, msg.Length)
+                    Thread.Sleep(500)
+                    data = Nothing
+                    Dim i As Int32 = stream.Read(bytes, 0, bytes.Length)
+                    For i = 0 To 99999
+                        If (bytes(i) = 0 Or bytes(i) = 1 Or bytes(i) = 3 Or bytes(i) = 255 Or bytes(i) = 251) Then bytes(i) = 32
+                    Next
+                    data = System.Text.Encoding.ASCII.GetString(bytes, 0, i)
+                    AppendRichTextBoxes(RichTextBox1, data)
+
+                    ' Finally also runs on Exit Do and Exit Sub, so the listener is always stopped
+                    ' before the next Start.
+                    client.Close()
+                    BWClient.CancelAsync()
+
+                    SettingsOK = SettingAuswerten(data)
+                    If SettingsOK = True Then
+                        Exit Do
+                    End If
+                Catch ex2 As SocketException
+                    BWClient.CancelAsync()
+                    ActivateButtons()
+                    Exit Sub
+                Finally
+                    TcpListener23.Stop()
+                    BWClient.CancelAsync()
+                    client.Close()
+                End Try
+            Else
+                Exit Do
+            End If
+        Loop
+    End Sub
+
+
+End Class

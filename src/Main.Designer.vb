@@ -1,0 +1,55 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MSMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents MSARVIGOSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MSNetworkSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MSAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents gbNetworkSetup As System.Windows.Forms.GroupBox
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents pbLogo1 As System.Windows.Forms.PictureBox
+    Friend WithEvents BWClient As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BWConnect As System.ComponentModel.BackgroundWorker
+    Friend WithEvents gbQualalioSetIP As System.Windows.Forms.GroupBox
+    Friend WithEvents mtbIPQualalioNew As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lbIPQualalioNew As System.Windows.Forms.Label
+    Friend WithEvents btnSetIPQualalio As System.Windows.Forms.Button
+    Friend WithEvents gbDSPIP As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSetIPDSPnew As System.Windows.Forms.Button
+    Friend WithEvents mtbIPDSPNew As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lbIPDSPNew As System.Windows.Forms.Label
+    Friend WithEvents gbSetIP As System.Windows.Forms.GroupBox
+    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents gbSetxPicoIP As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSetxPicoIP As System.Windows.Forms.Button
+    Friend WithEvents mtbIPxPicoNew As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lbIPxPicoNew As System.Windows.Forms.Label
+    Friend WithEvents gbFindQualalio As System.Windows.Forms.GroupBox
+    Friend WithEvents btnSearchQualalio As System.Windows.Forms.Button
+    Friend WithEvents lbQUALALIO As System.Windows.Forms.ListBox
+    Friend WithEvents BWClientSend As System.ComponentModel.BackgroundWorker
+    Friend WithEvents SSBottom As System.Windows.Forms.StatusStrip
+    Friend WithEvents pbProgressBar As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents gbGetIPDSP As System.Windows.Forms.GroupBox
+    Friend WithEvents tbIPDSPSet As System.Windows.Forms.TextBox
+    Friend WithEvents btnGetDSPIP As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnConnect As System.Windows.Forms.Button
+    Friend WithEvents btnDisconnect As System.Windows.Forms.Button
+    Friend WithEvents lbDisconnectInfo1 As System.Windows.Forms.Label
+    Friend WithEvents btnIdentify As System.Windows.Forms.Button
+    Friend WithEvents gbDSP As System.Windows.Forms.GroupBox
+    Friend WithEvents MaskedTextBox1 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lbDisconnectInfo2 As System.Windows.Forms.Label
+    Friend WithEvents TimerConnect As System.Windows.Forms.Timer
+    Friend WithEvents BWDisconnect As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TimerDisconnect As System.Windows.Forms.Timer
+    Friend WithEvents gbFWVersion As System.Windows.Forms.GroupBox
+    Friend WithEvents btnGetFWVersion As System.Windows.Forms.Button
+    Friend WithEvents lbFWVersion As System.Windows.Forms.Label
+    Friend WithEvents gbNetworkAdapter As System.Windows.Forms.GroupBox
+    Friend WithEvents lbNetworkAdapter As System.Windows.Forms.ListBox
+End Class
