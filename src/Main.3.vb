@@ -95,7 +95,7 @@ Partial Public Class Main
     ''' Disables every action that needs the panel and both IP entry boxes; btnConnect and
     ''' btnDisconnect are left as they are.
     ''' </summary>
-    Private Sub NoArvigo()
+    Private Sub DeactivateButtons()
 
         btnSetxPicoIP.Enabled = False
         btnSetIPDSPnew.Enabled = False
@@ -108,8 +108,8 @@ Partial Public Class Main
     End Sub
 
     ''' <summary>
-    ''' This only opens the way to connecting. The settings and IP buttons stay as NoArvigo left
-    ''' them until ArvigoConnected runs.
+    ''' This only opens the way to connecting. The settings and IP buttons stay as DeactivateButtons
+    ''' left them until ActivateButtons runs.
     ''' </summary>
     Private Sub ArvigoAvailable()
 
@@ -119,7 +119,7 @@ Partial Public Class Main
         mtbIPxPicoNew.Enabled = True
     End Sub
 
-    Private Sub ArvigoConnected()
+    Private Sub ActivateButtons()
 
         ' The set-IP buttons are enabled only if the address mask is completely filled at the
         ' moment this runs; typing afterwards does not update them here.

@@ -7,7 +7,6 @@ Imports System.Text
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    Private Connected As Boolean
     Private IPQualalio As String
     Private IPQualalioNew As String
     Private QualalioFound As Boolean
@@ -100,6 +99,12 @@ Partial Public Class Main
         End If
     End Sub
 
+    ' Nexia System k is index k - 1 and sends "!Systemk]", as DSPTesiraSet sends "!System0]".
+    Private Sub cbNexiaSystem_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbNexiaSystem.SelectedIndexChanged
+        DSPNexiaSet = "!System" & (cbNexiaSystem.SelectedIndex + 1) & "]"
+        DSPSystemSet = DSPNexiaSet
+    End Sub
+
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         If FontDialog1.ShowDialog = DialogResult.OK Then
             Me.Font = FontDialog1.Font
@@ -154,19 +159,19 @@ E_NotValid:
     ''' The panel set button needs both the current and the new address to be complete. The DSP set
     ''' button needs the current address and the new DSP address. An invalid entry clears the box.
     ''' </summary>
-    Private Sub mtbIPQualalio_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPQualalio.KeyUp
-        If mtbIPQualalio.MaskCompleted Then
-            IPvalid = IsValidIPAddress(mtbIPQualalio.Text)
+    Private Sub mtbIPArvigo_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPArvigo.KeyUp
+        If mtbIPArvigo.MaskCompleted Then
+            IPvalid = IsValidIPAddress(mtbIPArvigo.Text)
             If IPvalid = False Then
-                mtbIPQualalio.Text = ""
-                btnSetIPQualalio.Enabled = False
+                mtbIPArvigo.Text = ""
+                btnSetIPArvigo.Enabled = False
                 btnSetIPDSPnew.Enabled = False
             Else
-                IPQualalio = IPmodify(mtbIPQualalio.Text)
-                If mtbIPQualalioNew.MaskCompleted Then
-                    btnSetIPQualalio.Enabled = True
+                IPArvigo = IPmodify(mtbIPArvigo.Text)
+                If mtbIPArvigoNew.MaskCompleted Then
+                    btnSetIPArvigo.Enabled = True
                 Else
-                    btnSetIPQualalio.Enabled = False
+                    btnSetIPArvigo.Enabled = False
                 End If
                 If mtbIPDSPNew.MaskCompleted Then
                     btnSetIPDSPnew.Enabled = True
@@ -175,32 +180,32 @@ E_NotValid:
                 End If
             End If
         Else
-            btnSetIPQualalio.Enabled = False
+            btnSetIPArvigo.Enabled = False
             btnSetIPDSPnew.Enabled = False
         End If
     End Sub
 
-    Private Sub mtbIPQualalioNew_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPQualalioNew.KeyUp
-        If mtbIPQualalioNew.MaskCompleted Then
-            IPvalid = IsValidIPAddress(mtbIPQualalioNew.Text)
+    Private Sub mtbIPArvigoNew_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPArvigoNew.KeyUp
+        If mtbIPArvigoNew.MaskCompleted Then
+            IPvalid = IsValidIPAddress(mtbIPArvigoNew.Text)
             If IPvalid = False Then
-                mtbIPQualalioNew.Text = ""
-                btnSetIPQualalio.Enabled = False
+                mtbIPArvigoNew.Text = ""
+                btnSetIPArvigo.Enabled = False
             Else
-                IPQualalioNew = IPmodify(mtbIPQualalioNew.Text)
-                If mtbIPQualalio.MaskCompleted Then
-                    btnSetIPQualalio.Enabled = True
+                IPArvigoNew = IPmodify(mtbIPArvigoNew.Text)
+                If mtbIPArvigo.MaskCompleted Then
+                    btnSetIPArvigo.Enabled = True
                 Else
-                    btnSetIPQualalio.Enabled = False
+                    btnSetIPArvigo.Enabled = False
                 End If
             End If
         Else
-            btnSetIPQualalio.Enabled = False
+            btnSetIPArvigo.Enabled = False
         End If
     End Sub
 
     ''' <summary>
-    ''' A valid address alone does not enable the button. QualalioFound must also be True.
+    ''' A valid address alone does not enable the button. ArvigoFound must also be True.
     ''' </summary>
     Private Sub mtbIPDSPNew_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles mtbIPDSPNew.KeyUp
         If mtbIPDSPNew.MaskCompleted Then
@@ -210,7 +215,7 @@ E_NotValid:
                 btnSetIPDSPnew.Enabled = False
             Else
                 IPDSP = IPmodify(mtbIPDSPNew.Text)
-                If QualalioFound Then
+                If ArvigoFound Then
                     btnSetIPDSPnew.Enabled = True
                 Else
                     btnSetIPDSPnew.Enabled = False
@@ -229,7 +234,7 @@ E_NotValid:
                 btnSetxPicoIP.Enabled = False
             Else
                 IPXPico = IPmodify(mtbIPxPicoNew.Text)
-                If QualalioFound Then
+                If ArvigoFound Then
                     btnSetxPicoIP.Enabled = True
                 Else
                     btnSetxPicoIP.Enabled = False
@@ -246,12 +251,12 @@ E_NotValid:
     ''' taken as the answer to the prompt that is current at that moment, so the order and count
     ''' must stay in step with the panel's prompts.
     ''' </summary>
-    Private Sub btnSetIPQualalio_Click(sender As System.Object, e As System.EventArgs) Handles btnSetIPQualalio.Click
+    Private Sub btnSetIPArvigo_Click(sender As System.Object, e As System.EventArgs) Handles btnSetIPArvigo.Click
         Dim Strings(3) As String
         Try
-            Strings = Split(IPQualalioNew, ".", , CompareMethod.Binary)
+            Strings = Split(IPArvigoNew, ".", , CompareMethod.Binary)
 
-            Connect(IPQualalio, "9999")
+            Connect(IPArvigo, "9999")
             SendCr9999()
 
             Command = "0" & Chr(13)
@@ -343,8 +348,8 @@ E_NotValid:
                 returndata = Encoding.ASCII.GetString(inStream)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
-            IPQualalio = IPQualalioNew
-            Strings = Split(IPQualalio, ".", , CompareMethod.Binary)
+            IPArvigo = IPArvigoNew
+            Strings = Split(IPArvigo, ".", , CompareMethod.Binary)
             Dim k As Integer = 0
             Dim len As Integer
             Do While k <= 3
@@ -356,7 +361,7 @@ E_NotValid:
                 End If
                 k = k + 1
             Loop
-            mtbIPQualalio.Text = Strings(0) + Strings(1) + Strings(2) + Strings(3)
+            mtbIPArvigo.Text = Strings(0) + Strings(1) + Strings(2) + Strings(3)
             tnSocket.Close()
         Catch ex As Exception
         End Try
@@ -377,7 +382,7 @@ E_NotValid:
 
             Strings = Split(IPDSP, ".", , CompareMethod.Binary)
 
-            Connect(IPQualalio, "9999")
+            Connect(IPArvigo, "9999")
 
             SendCr9999()
             Thread.Sleep(200)
@@ -495,14 +500,43 @@ E_NotValid:
     End Function
 
     ''' <summary>
-    ''' DoEvents repaints the cleared boxes before the worker starts. btnSearchQualalio is disabled
+    ''' Reads the panel's remote host from the reply to "1" in its menu and leaves the menu without
+    ''' saving, so nothing changes on the panel.
+    ''' </summary>
+    Private Sub getDSPIP()
+        Connect(IPArvigo, "9999")
+        SendCr9999()
+        Command = "1" & Chr(13)
+        SendBytes = Encoding.ASCII.GetBytes(Command)
+        tnSocket.Send(SendBytes, SendBytes.Length, 0)
+        Thread.Sleep(300)
+        returndata = ""
+        While tnSocket.Available > 0
+            tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+            returndata = Encoding.ASCII.GetString(inStream)
+        End While
+        'Remote IP Adr: a.b.c.d, Port n
+        Dim t As Integer = InStr(returndata, "Remote IP Adr: ")
+        Dim Remote() As String = returndata.Substring(t + 14).Split(",")
+        AppendTextBoxes(tbIPDSPSet, Remote(0).Trim)
+        AppendTextBoxes(tbTCPDSPSet, Val(Remote(1).Replace("Port", "")))
+        tnSocket.Close()
+    End Sub
+
+    Private Sub btnGetDSPIP_Click(sender As System.Object, e As System.EventArgs) Handles btnGetDSPIP.Click
+        Timer3.Enabled = True
+        BWGetIPDSP.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' DoEvents repaints the cleared boxes before the worker starts. btnSearchArvigo is disabled
     ''' during the work. RunWorkerAsync throws if BWSetDSPIP is already busy.
     ''' </summary>
     Private Sub btnSetIPDSPnew_Click(sender As System.Object, e As System.EventArgs) Handles btnSetIPDSPnew.Click
         AppendTextBoxes(tbIPDSPSet, "")
         AppendTextBoxes(tbTCPDSPSet, "")
         Application.DoEvents()
-        btnSearchQualalio.Enabled = False
+        btnSearchArvigo.Enabled = False
         Timer3.Enabled = True
         BWSetDSPIP.RunWorkerAsync()
     End Sub
@@ -567,7 +601,7 @@ E_NotValid:
     Private Sub btnGetSettings_Click(sender As System.Object, e As System.EventArgs) Handles btnGetSettings.Click
         btnConnect.Enabled = False
         btnDisconnect.Enabled = False
-        btnSearchQualalio.Enabled = False
+        btnSearchArvigo.Enabled = False
         btnIdentify.Enabled = False
 
         DeactivateButtons()
@@ -604,8 +638,8 @@ E_NotValid:
                 Dim strTemp As Integer = InStr(ipFromClient, ":", CompareMethod.Binary)
                 ipFromClient = ipFromClient.Substring(0, strTemp - 1)
                 ' This is an exact string comparison. The endpoint text has no leading zeros, so
-                ' IPQualalio must be in the form IPmodify produces.
-                If IPQualalio <> ipFromClient Then
+                ' IPArvigo must be in the form IPmodify produces.
+                If IPArvigo <> ipFromClient Then
                     MsgBox("The wrong QUALALIO is connected! Please reconfigure the QUALALIO with the IP " & ipFromClient & "! Always click on disconnect before removing the QUALALIO!", MsgBoxStyle.Critical, "Wrong QUALALIO connected!")
                     TcpListener23.Stop()
                     BWClient.CancelAsync()

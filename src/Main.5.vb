@@ -127,6 +127,14 @@ Partial Public Class Main
         End If
     End Sub
 
+    Private Sub AppendButtons(ByVal TB As Button, ByVal Value As Boolean)
+        If TB.InvokeRequired Then
+            TB.Invoke(New AppendButtonDelegate(AddressOf AppendButtons), New Object() {TB, Value})
+        Else
+            TB.Enabled = Value
+        End If
+    End Sub
+
     Private Sub FaderBlock(ByVal Value As String)
         If Value = "-49" Then
         End If
@@ -453,7 +461,6 @@ Partial Public Class Main
 
     End Sub
     Sub WaitForPackets()
-        Dim first As Boolean = False
         Dim bytesPending As Integer
         Dim receive As Byte()
         Dim Split1() As String
@@ -465,17 +472,19 @@ Partial Public Class Main
         IP_UDP(1) = ""
         lbARVIGO.Items.Clear()
         bytesPending = client.Available
-        ' Assumes 4 bytes for the first datagram plus 30 bytes per panel. For example, 64 bytes
-        ' pending gives (64 - 4) / 30 = 2. The Double result is rounded when stored as an Integer.
-        XpicoanDevices = (bytesPending - 4) / 30
+        ' Available gives every pending byte on Windows but only the next datagram under Mono, so
+        ' the datagrams are counted as they are read, until none is left.
         While bytesPending > 0
-            For i = 0 To XpicoanDevices
                 ' Receive blocks until a datagram arrives and overwrites receivePoint with the
-                ' sender's endpoint. The loop expects XpicoanDevices + 1 datagrams.
+                ' sender's endpoint.
                 receive = client.Receive(receivePoint)
-                ' The first datagram (index 0) is not parsed for a MAC, so panels are stored and
-                ' listed from index 1.
-                If first = True Then
+                ' Only a panel's 30-byte answer is parsed for a MAC and counted, so panels are
+                ' stored and listed from index 1. The program's own 4-byte query goes to index 0;
+                ' a socket bound to one adapter (Multinetwork) doesn't get it back under Linux.
+                i = 0
+                If receive.Length = 30 Then
+                    XpicoanDevices = XpicoanDevices + 1
+                    i = XpicoanDevices
                     HexArray(0) = Hex(receive(24))
                     HexArray(1) = Hex(receive(25)).ToString
                     HexArray(2) = Hex(receive(26)).ToString
@@ -513,8 +522,6 @@ Partial Public Class Main
                     len = IP_UDP(i).Length
                 End While
                 bytesPending = client.Available
-                first = True
-            Next
         End While
         For j = 1 To XpicoanDevices
             XPicoNames = XPicoNames & IP_UDP(j) & "MAC: 0" & MAC_UDP(j) & vbCr
@@ -524,7 +531,7 @@ Partial Public Class Main
         ' 1 after the reset above.
         If IP_UDP(1) = Nothing Then
             ArvigoFound = False
-            NoArvigo()
+            DeactivateButtons()
             MsgBox("No ARVIGO has been found in your Network!", MsgBoxStyle.Critical, "No ARVIGO found")
         Else
             ArvigoFound = True
@@ -648,6 +655,10 @@ Partial Public Class Main
         MSNetworkSetup.ForeColor = Color.Gainsboro
     End Sub
     
+    Private Sub MSAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MSAbout.Click
+        MsgBox(My.Application.Info.Title & vbCr & System.String.Format("Version {0}.{1:00}", My.Application.Info.Version.Major, My.Application.Info.Version.Minor) & vbCr & My.Application.Info.Copyright & vbCr & PIwebpage, MsgBoxStyle.Information, "About")
+    End Sub
+
     Private Sub MSAbout_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles MSAbout.MouseEnter
         MSAbout.ForeColor = Color.White
     End Sub
@@ -682,6 +693,15 @@ Partial Public Class Main
         btnIdentify.Enabled = False
         Timer1.Enabled = True
         BWClientSend.RunWorkerAsync()
+    End Sub
+
+    ' The panel takes several frames in one exchange, so all settings go in one.
+    Private Sub BWClientSend_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWClientSend.DoWork
+        SendValue(FaderBlockSet & ButtonBlockSet & LEDBlockSet & DSPSystemSet & Fader1max & Fader2max & Fader3max & Fader4max & Fader5max & Fader6max & Fader7max & Fader8max)
+    End Sub
+
+    Private Sub BWClientSend_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BWClientSend.RunWorkerCompleted
+        BWClientSend.CancelAsync()
     End Sub
 
 End Class

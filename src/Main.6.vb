@@ -25,6 +25,76 @@ Partial Public Class Main
 
     '------------------- BGWorker - Connect to TCP Device ----------------------
 
+    Private Sub btnConnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConnect.Click
+        DeactivateButtons()
+        btnConnect.Enabled = False
+        btnDisconnect.Enabled = False
+        btnSearchArvigo.Enabled = False
+        btnIdentify.Enabled = False
+        TimerConnect.Enabled = True
+        BWConnect.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' Points the panel at this computer (port 23), takes its call to open the setup mode and then
+    ''' checks the firmware on its next call. The mirror of BWDisconnect_DoWork.
+    ''' </summary>
+    Private Sub BWConnect_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWConnect.DoWork
+        success = False
+        If Multinetwork = False Then
+            Dim ipadress() As IPAddress = System.Net.Dns.GetHostEntry(System.Net.Dns.GetHostName).AddressList
+            For Each adapterIP As IPAddress In ipadress
+                If adapterIP.AddressFamily.ToString = ProtocolFamily.InterNetwork.ToString Then
+                    IP = adapterIP.ToString
+                End If
+            Next
+        End If
+        IPArvigoArray = IPArvigo.Split(".")
+        IPArray = IP.Split(".")
+        If IPArray(0) <> IPArvigoArray(0) Or IPArray(1) <> IPArvigoArray(1) Or IPArray(2) <> IPArvigoArray(2) Then
+            If Multinetwork = True Then
+                MsgBox("The selected ARVIGO is either in the wrong IP-range or you've selected the wrong Network adapter on the Network setup page.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            Else
+                MsgBox("The selected ARVIGO is in the wrong IP-range! Please set the IP-address in the same IP-range as your computer.", MsgBoxStyle.Critical, "Wrong IP-range!")
+            End If
+            Exit Sub
+        End If
+
+        IPDSP = IP
+        TCPPort = "23"
+        If setnewDSPIP() = False Then
+            Exit Sub
+        End If
+        tnSocket.Close()
+
+        TcpListener23.Start()
+        clientTCP = TcpListener23.AcceptTcpClient()
+        stream23 = clientTCP.GetStream()
+        Dim IPCheck As String = clientTCP.Client.RemoteEndPoint.ToString
+        IPCheck = IPCheck.Substring(0, InStr(IPCheck, ":") - 1)
+        If IPArvigo <> IPCheck Then
+            MsgBox("The wrong ARVIGO is connected! Please reconfigure the ARVIGO with the IP " & IPCheck & "! Always click on disconnect before removing the ARVIGO!", vbCritical, "Wrong ARVIGO connected!")
+            TcpListener23.Stop()
+            clientTCP.Close()
+            Exit Sub
+        End If
+        outStream = System.Text.Encoding.ASCII.GetBytes(OpenSetupMode)
+        stream23.Write(outStream, 0, outStream.Length)
+        Thread.Sleep(500)
+        If stream23.DataAvailable = True Then
+            Dim Buffer As Integer = stream23.Read(bytes, 0, bytes.Length)
+            AppendRichTextBoxes(RichTextBox1, System.Text.Encoding.ASCII.GetString(bytes, 0, Buffer))
+        End If
+        ' Every exchange ends by closing, so the panel calls again for the next one.
+        stream23.Close()
+        clientTCP.Close()
+
+        WrongDevice = False
+        GetFWVersion()
+        Connected = True
+        success = True
+    End Sub
+
     Private Sub BWConnect_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BWConnect.RunWorkerCompleted
         TimerConnect.Enabled = False
         time = 0
@@ -89,6 +159,15 @@ Partial Public Class Main
 
 
     '--------------------------------------- Disonnect BG Worker --------------------------------
+    Private Sub btnDisconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisconnect.Click
+        DeactivateButtons()
+        btnDisconnect.Enabled = False
+        btnConnect.Enabled = False
+        TimerDisconnect.Enabled = True
+        Application.DoEvents()
+        BWDisconnect.RunWorkerAsync()
+    End Sub
+
     Private Sub BWDisconnect_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWDisconnect.DoWork
 
         Dim time As Integer
@@ -374,7 +453,7 @@ SetupClientTCP:
     ''' as received.
     ''' </summary>
     Public Function FWVersionAuswerten(ByVal FW As String) As Boolean
-        Dim teststrContains As String = "ARVIGOnano2QSC"
+        Dim teststrContains As String = "ARVIGOnano2Biamp"
         Dim containsString As Integer
 
         containsString = InStr(FW, teststrContains)
@@ -423,7 +502,7 @@ SetupClientTCP:
 
     End Function
 
-    Private Sub lbNetworkAdapter_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles lbNetworkAdapter.DrawItem
+    Private Sub lbNetworkAdapter_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles lbNetworkAdapter.DrawItem, lbARVIGO.DrawItem
         ' Draw the background of the ListBox control for each item.
         e.DrawBackground()
         If (e.State And Windows.Forms.DrawItemState.Selected) = Windows.Forms.DrawItemState.Selected Then
@@ -435,7 +514,7 @@ SetupClientTCP:
         Using brush As New SolidBrush(e.ForeColor)
             ' Index is -1 when the list has no items, so no text is drawn.
             If e.Index <> -1 Then
-                e.Graphics.DrawString(lbNetworkAdapter.GetItemText(lbNetworkAdapter.Items(e.Index)), e.Font, brush, e.Bounds)
+                e.Graphics.DrawString(sender.GetItemText(sender.Items(e.Index)), e.Font, brush, e.Bounds)
 
             End If
         End Using
@@ -462,12 +541,12 @@ SetupClientTCP:
     End Sub
 
     '--------------------------------------------------------  BGW Identify--------------------------
-    Private Sub TimerIdentify_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerIdentify.Tick
+    Private Sub TimerIdentify_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerIdentify.Tick, Timer1.Tick, Timer2.Tick
         time = time + 1
         pbProgressBar.Value = time
-        ' Buttons are re-enabled only when the bar reaches 100, not when BWIdentify completes.
+        ' Buttons are re-enabled only when the bar reaches 100, not when the worker completes.
         If pbProgressBar.Value = 100 Then
-            TimerIdentify.Enabled = False
+            sender.Enabled = False
             pbProgressBar.Value = 0
             time = 0
             ActivateButtons()
@@ -475,6 +554,49 @@ SetupClientTCP:
             btnIdentify.Enabled = True
         End If
     End Sub
+
+    Private Sub btnIdentify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIdentify.Click
+        DeactivateButtons()
+        btnDisconnect.Enabled = False
+        btnIdentify.Enabled = False
+        TimerIdentify.Enabled = True
+        BWIdentify.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>
+    ''' One exchange: takes the panel's call on TcpListener23 and writes Value to it.
+    ''' </summary>
+    Public Function SendValue(ByVal Value As String) As Boolean
+        Dim bytes(99999) As Byte
+        Dim tcpclnt2 As System.Net.Sockets.TcpClient
+        Dim stream2 As System.Net.Sockets.NetworkStream
+
+        TcpListener23.Start()
+        tcpclnt2 = TcpListener23.AcceptTcpClient
+        stream2 = tcpclnt2.GetStream
+        Dim IPCheck As String = tcpclnt2.Client.RemoteEndPoint.ToString
+        IPCheck = IPCheck.Substring(0, InStr(IPCheck, ":") - 1)
+        If IPArvigo <> IPCheck Then
+            MsgBox("The wrong ARVIGO is connected! Please reconfigure the ARVIGO with the IP " & IPCheck & "! Always click on disconnect before removing the ARVIGO!", vbCritical, "Wrong ARVIGO connected!")
+            TcpListener23.Stop()
+            tcpclnt2.Close()
+            Return False
+        End If
+        Try
+            Dim outStream As Byte() = System.Text.Encoding.ASCII.GetBytes(Value)
+            stream2.Write(outStream, 0, outStream.Length)
+            Thread.Sleep(500)
+            If stream2.DataAvailable = True Then
+                Dim Buffer As Integer = stream2.Read(bytes, 0, bytes.Length)
+                AppendRichTextBoxes(RichTextBox1, System.Text.Encoding.ASCII.GetString(bytes, 0, Buffer))
+            End If
+            Return True
+        Catch ex As SocketException
+            Return False
+        Finally
+            tcpclnt2.Close()
+        End Try
+    End Function
 
     Private Sub BWIdentify_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWIdentify.DoWork
         SendValue(Identify)
