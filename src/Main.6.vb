@@ -160,8 +160,10 @@ Partial Public Class Main
 
     '--------------------------------------- Disonnect BG Worker --------------------------------
     Private Sub btnDisconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisconnect.Click
-        DeactivateButtons()
         btnDisconnect.Enabled = False
+        btnSendSettings.Enabled = False
+        btnGetSettings.Enabled = False
+        btnIdentify.Enabled = False
         btnConnect.Enabled = False
         TimerDisconnect.Enabled = True
         Application.DoEvents()
