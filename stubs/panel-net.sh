@@ -3,7 +3,8 @@
 # for this PC and one for the ARVIGOnano panel stand-in (stubs/Panel). Broadcasts and port 23 stay
 # inside them. Starts the stand-in in its namespace, runs the given command in the PC namespace and
 # cleans up after. Run as root.
-#   stubs/panel-net.sh [--second-adapter] [--panel-log FILE] [-- stand-in options] -- command [args]
+#   stubs/panel-net.sh [--second-adapter] [--no-panel] [--panel-log FILE] [-- stand-in options] -- command [args]
+# --no-panel starts no stand-in.
 # --second-adapter gives the PC a second address in another range (10.77.0.1).
 # Stand-in options: --mac, --firmware, --dsp, --dsp-port, --settings (see stubs/Panel/Panel.vb).
 set -euo pipefail
@@ -15,10 +16,12 @@ SECOND_IP=10.77.0.1
 PANEL_IP=10.23.5.77
 PANEL_LOG=/tmp/tbx-panel.log
 second=0
+panel=1
 panel_args=()
 while [ $# -gt 0 ]; do
   case "$1" in
     --second-adapter) second=1; shift ;;
+    --no-panel) panel=0; shift ;;
     --panel-log) PANEL_LOG=$2; shift 2 ;;
     --) shift
         # stand-in options come first when a second "--" follows
@@ -64,10 +67,12 @@ mkdir -p /etc/netns/$PC
   [ $second = 1 ] && echo "$SECOND_IP $(hostname)"
 } > /etc/netns/$PC/hosts
 
-panel_exe=$(ls "$here"/Panel/bin/*/net48/Panel.exe | head -n 1)
-ip netns exec $PANEL mono "$panel_exe" --ip $PANEL_IP --prefix 24 --dev tbx1 ${panel_args[@]+"${panel_args[@]}"} > "$PANEL_LOG" 2>&1 &
-panel_pid=$!
-sleep 1
+if [ $panel = 1 ]; then
+  panel_exe=$(ls "$here"/Panel/bin/*/net48/Panel.exe | head -n 1)
+  ip netns exec $PANEL mono "$panel_exe" --ip $PANEL_IP --prefix 24 --dev tbx1 ${panel_args[@]+"${panel_args[@]}"} > "$PANEL_LOG" 2>&1 &
+  panel_pid=$!
+  sleep 1
+fi
 
 set +e
 ip netns exec $PC env PANEL_LOG="$PANEL_LOG" "$@"
