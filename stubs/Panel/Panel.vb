@@ -156,8 +156,8 @@ Module Panel
                 If line <> "" Then
                     If prompt >= 8 AndAlso prompt <= 11 Then host(prompt - 8) = CInt(line).ToString()
                     If prompt = 12 Then port = CInt(line)
-                    Log("menu: " & prompts(prompt).Split("("c, "?"c)(0).Trim() & " = " & line)
                 End If
+                Log("menu: " & prompts(prompt).Split("("c, "?"c)(0).Trim() & If(line = "", " kept", " = " & line))
                 prompt = prompt + 1
                 If prompt < prompts.Count Then
                     Send(stream, prompts(prompt))

@@ -12,6 +12,18 @@ Public Class NetworkTests
             Dim row As String = Assert.Single(form.lbARVIGO.Items.Cast(Of String)())
             Assert.Matches("^10\.23\.5\.\d+ +" & PanelMac & "$", row)
             Assert.Equal(row.Split(" "c)(0), Ui.Field(form, "IPArvigo"))
+            Using image As New Bitmap(form.lbARVIGO.Width, form.lbARVIGO.Height)
+                Ui.Pump(300)
+                Using screen As Graphics = Graphics.FromImage(image)
+                    screen.CopyFromScreen(form.lbARVIGO.PointToScreen(Point.Empty), Point.Empty, image.Size)
+                End Using
+                ' the row's text is drawn in the list's own colours
+                Dim colours As New HashSet(Of Integer)
+                For x As Integer = 0 To image.Width - 1
+                    colours.Add(image.GetPixel(x, 8).ToArgb())
+                Next
+                Assert.True(colours.Count > 2, "row not drawn")
+            End Using
             Assert.True(form.btnConnect.Enabled)
             Assert.Empty(Ui.Messages)
         Finally
