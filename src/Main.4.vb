@@ -268,14 +268,14 @@ E_NotValid:
             ' the last Receive, and anything that arrives after the drain is seen only by the next
             ' step.
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i As Int32 = 0 To 10000
                     ' The values 255 and 251 are the Telnet IAC and WILL bytes, and 0, 1 and 3
                     ' appear in option negotiation. Replacing them with spaces keeps the text box
                     ' readable.
                     If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
             Command = Strings(0) & Chr(13)
@@ -284,11 +284,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i As Int32 = 0 To 10000
                     If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
             Command = Strings(1) & Chr(13)
@@ -297,11 +297,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i As Int32 = 0 To 10000
                     If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
             Command = Strings(2) & Chr(13)
@@ -310,11 +310,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i As Int32 = 0 To 10000
                     If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
             Command = Strings(3) & Chr(13)
@@ -323,11 +323,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i As Int32 = 0 To 10000
                     If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
             ' These empty answers move through the remaining prompts before "9" is sent. Changing
@@ -341,11 +341,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i As Int32 = 0 To 10000
                     If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
             IPArvigo = IPArvigoNew
@@ -364,6 +364,8 @@ E_NotValid:
             mtbIPArvigo.Text = Strings(0) + Strings(1) + Strings(2) + Strings(3)
             tnSocket.Close()
         Catch ex As Exception
+            tnSocket.Close()
+            MsgBox("An Error occured, please try it again.", MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 
@@ -391,6 +393,8 @@ E_NotValid:
             tnSocket.Send(SendBytes, SendBytes.Length, 0)
             Thread.Sleep(300)
             returndata = ""
+            ' The whole buffer is decoded here: the length that Substring takes below is an index
+            ' into the text, which the rest of the buffer makes room for.
             While tnSocket.Available > 0
                 tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i4 As Int32 = 0 To 10000
@@ -417,11 +421,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i1 As Int32 = 0 To 10000
                     If (inStream(i1) = 0 Or inStream(i1) = 1 Or inStream(i1) = 3 Or inStream(i1) = 255 Or inStream(i1) = 251) Then inStream(i1) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             Command = Strings(1) & Chr(13)
             SendBytes = Encoding.ASCII.GetBytes(Command)
@@ -429,11 +433,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i2 As Int32 = 0 To 10000
                     If (inStream(i2) = 0 Or inStream(i2) = 1 Or inStream(i2) = 3 Or inStream(i2) = 255 Or inStream(i2) = 251) Then inStream(i2) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             Command = Strings(2) & Chr(13)
             SendBytes = Encoding.ASCII.GetBytes(Command)
@@ -441,11 +445,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i3 As Int32 = 0 To 10000
                     If (inStream(i3) = 0 Or inStream(i3) = 1 Or inStream(i3) = 3 Or inStream(i3) = 255 Or inStream(i3) = 251) Then inStream(i3) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             Command = Strings(3) & Chr(13)
             SendBytes = Encoding.ASCII.GetBytes(Command)
@@ -453,11 +457,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i4 As Int32 = 0 To 10000
                     If (inStream(i4) = 0 Or inStream(i4) = 1 Or inStream(i4) = 3 Or inStream(i4) = 255 Or inStream(i4) = 251) Then inStream(i4) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             Command = TCPPort & Chr(13)
             SendBytes = Encoding.ASCII.GetBytes(Command)
@@ -465,11 +469,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i5 As Int32 = 0 To 10000
                     If (inStream(i5) = 0 Or inStream(i5) = 1 Or inStream(i5) = 3 Or inStream(i5) = 255 Or inStream(i5) = 251) Then inStream(i5) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
 
             For i = 1 To 6
@@ -481,11 +485,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i6 As Int32 = 0 To 10000
                     If (inStream(i6) = 0 Or inStream(i6) = 1 Or inStream(i6) = 3 Or inStream(i6) = 255 Or inStream(i6) = 251) Then inStream(i6) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
 
             If tnSocket.Connected Then
@@ -512,8 +516,8 @@ E_NotValid:
         Thread.Sleep(300)
         returndata = ""
         While tnSocket.Available > 0
-            tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
-            returndata = Encoding.ASCII.GetString(inStream)
+            Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+            returndata = Encoding.ASCII.GetString(inStream, 0, count)
         End While
         'Remote IP Adr: a.b.c.d, Port n
         Dim t As Integer = InStr(returndata, "Remote IP Adr: ")
@@ -553,11 +557,11 @@ E_NotValid:
             Thread.Sleep(200)
             returndata = ""
             While tnSocket.Available > 0
-                tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
+                Dim count As Int32 = tnSocket.Receive(inStream, tnSocket.ReceiveBufferSize, 0)
                 For i As Int32 = 0 To 10000
                     If (inStream(i) = 0 Or inStream(i) = 1 Or inStream(i) = 3 Or inStream(i) = 255 Or inStream(i) = 251) Then inStream(i) = 32
                 Next
-                returndata = Encoding.ASCII.GetString(inStream)
+                returndata = Encoding.ASCII.GetString(inStream, 0, count)
             End While
             AppendRichTextBoxes(RichTextBox1, returndata)
         Catch ex As Exception
@@ -565,9 +569,9 @@ E_NotValid:
     End Sub
 
     ''' <summary>
-    ''' Retries until a TCP connection succeeds, with a new socket on every attempt and no pause
-    ''' between failed attempts. Only SocketException is retried. A bad address or port text from
-    ''' Parse or CInt propagates to the caller.
+    ''' Tries up to ten times, one second apart, with a new socket on every attempt; a failed socket
+    ''' is closed. Only SocketException is retried, and the tenth one propagates to the caller, as
+    ''' does a bad address or port text from Parse or CInt.
     ''' </summary>
     Sub Connect(ByVal IP As String, ByVal Port As String)
         Dim numIP As String = ""
@@ -592,6 +596,10 @@ E_NotValid:
                     Thread.Sleep(1000)
                 End If
             Catch ex As SocketException
+                tnSocket.Close()
+                counter = counter + 1
+                If counter = 10 Then Throw
+                Thread.Sleep(1000)
                 Continue Do
             End Try
             Exit Do
@@ -654,8 +662,8 @@ E_NotValid:
                     Thread.Sleep(500)
                     data = Nothing
                     Dim i As Int32 = stream.Read(bytes, 0, bytes.Length)
-                    For i = 0 To 99999
-                        If (bytes(i) = 0 Or bytes(i) = 1 Or bytes(i) = 3 Or bytes(i) = 255 Or bytes(i) = 251) Then bytes(i) = 32
+                    For j As Int32 = 0 To 99999
+                        If (bytes(j) = 0 Or bytes(j) = 1 Or bytes(j) = 3 Or bytes(j) = 255 Or bytes(j) = 251) Then bytes(j) = 32
                     Next
                     data = System.Text.Encoding.ASCII.GetString(bytes, 0, i)
                     AppendRichTextBoxes(RichTextBox1, data)

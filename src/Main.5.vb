@@ -598,20 +598,33 @@ Partial Public Class Main
 
         ' Convert.ToInt32 throws FormatException on an empty or non-numeric part. An address with
         ' fewer than four parts throws IndexOutOfRangeException.
-        ERIP1 = Convert.ToInt32(IPnewArray(0))
-        ERIP2 = Convert.ToInt32(IPnewArray(1))
-        ERIP3 = Convert.ToInt32(IPnewArray(2))
-        ERIP4 = Convert.ToInt32(IPnewArray(3))
+        Try
+            ERIP1 = Convert.ToInt32(IPnewArray(0))
+            ERIP2 = Convert.ToInt32(IPnewArray(1))
+            ERIP3 = Convert.ToInt32(IPnewArray(2))
+            ERIP4 = Convert.ToInt32(IPnewArray(3))
 
-        IP1 = Convert.ToInt32(MACArray(0), 16)
-        IP2 = Convert.ToInt32(MACArray(1), 16)
+            IP1 = Convert.ToInt32(MACArray(0), 16)
+            IP2 = Convert.ToInt32(MACArray(1), 16)
 
-        NewIP1Byte = Convert.ToByte(ERIP1)
-        NewIP2Byte = Convert.ToByte(ERIP2)
-        NewIP3Byte = Convert.ToByte(ERIP3)
-        NewIP4Byte = Convert.ToByte(ERIP4)
-        MACByte = Convert.ToByte(IP1)
-        MACByte1 = Convert.ToByte(IP2)
+            NewIP1Byte = Convert.ToByte(ERIP1)
+            NewIP2Byte = Convert.ToByte(ERIP2)
+            NewIP3Byte = Convert.ToByte(ERIP3)
+            NewIP4Byte = Convert.ToByte(ERIP4)
+            MACByte = Convert.ToByte(IP1)
+            MACByte1 = Convert.ToByte(IP2)
+        Catch ex As Exception
+            ' Nothing is sent. The port is freed for the next search and the page is set back as
+            ' after a completed change.
+            client.Close()
+            mtbIPxPicoNew.Text = ""
+            ActivateButtons()
+            ArvigoAvailable()
+            AppendButtons(btnGetSettings, False)
+            AppendButtons(btnSendSettings, False)
+            MsgBox("IP address is not valid!", MsgBoxStyle.Critical, "IP not valid")
+            Exit Sub
+        End Try
 
         send(14) = MACByte
         send(15) = MACByte1

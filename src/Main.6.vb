@@ -41,6 +41,7 @@ Partial Public Class Main
     ''' </summary>
     Private Sub BWConnect_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWConnect.DoWork
         success = False
+        WrongDevice = False
         If Multinetwork = False Then
             Dim ipadress() As IPAddress = System.Net.Dns.GetHostEntry(System.Net.Dns.GetHostName).AddressList
             For Each adapterIP As IPAddress In ipadress
@@ -89,7 +90,6 @@ Partial Public Class Main
         stream23.Close()
         clientTCP.Close()
 
-        WrongDevice = False
         GetFWVersion()
         Connected = True
         success = True
@@ -205,7 +205,7 @@ Partial Public Class Main
             If IPArvigo = IPCheck Then
                 Try
 
-                    Dim Buffer As Integer
+                    Dim Buffer, count As Integer
 
                     stream23.Flush()
 
@@ -215,10 +215,9 @@ Partial Public Class Main
                     data = Nothing
 
                     If stream23.DataAvailable = True Then
-                        ' The count from Read is discarded and Buffer is reused as the scan index,
-                        ' so the whole 100000-byte buffer is cleaned and decoded, not only the
-                        ' bytes just read.
-                        Buffer = stream23.Read(bytes, 0, bytes.Length)
+                        ' Buffer is reused as the scan index, so only the count from Read is
+                        ' decoded.
+                        count = stream23.Read(bytes, 0, bytes.Length)
                         Buffer = 0
                         While Buffer < 100000
                             ' Bytes 0, 1, 3, 255 and 251 become spaces so they don't show up as
@@ -230,8 +229,7 @@ Partial Public Class Main
                         End While
 
 
-                        ' Buffer is 100000 after the scan, so GetString decodes the full buffer.
-                        data = System.Text.Encoding.ASCII.GetString(bytes, 0, Buffer)
+                        data = System.Text.Encoding.ASCII.GetString(bytes, 0, count)
                         AppendRichTextBoxes(RichTextBox1, data)
 
                     End If
@@ -278,8 +276,8 @@ SetupClientTCP:
 
         TCPPort = "1702"
         ' Port is forced to 1702 before the processor's IP is written back on disconnect, so any
-        ' port chosen in cbTCPDSP is not used for this call.
-        success = setnewDSPIP()
+        ' port chosen in cbTCPDSP is not used for this call. A failed close keeps success False.
+        success = setnewDSPIP() And success
         tnSocket.Shutdown(SocketShutdown.Both)
         tnSocket.Disconnect(True)
         tnSocket.Close()
@@ -368,8 +366,9 @@ SetupClientTCP:
     End Sub
 
     ''' <summary>
-    ''' Blocks on AcceptTcpClient until the device connects on the listener, then sends GetFW and
-    ''' sets WrongDevice from the reply. Callers read WrongDevice rather than the Boolean result.
+    ''' Waits up to ten seconds for the device to connect on the listener, then sends GetFW and
+    ''' sets WrongDevice from the reply. Without a connection, as without a reply, WrongDevice is
+    ''' set. Callers read WrongDevice rather than the Boolean result.
     ''' </summary>
     Public Function GetFWVersion() As Boolean
         Dim ListenPort As Integer = 10007
@@ -386,6 +385,14 @@ SetupClientTCP:
         Dim stream2 As System.Net.Sockets.NetworkStream
 
         TcpListener23.Start()
+        For wait As Integer = 1 To 100
+            If TcpListener23.Pending() Then Exit For
+            Thread.Sleep(100)
+        Next
+        If Not TcpListener23.Pending() Then
+            WrongDevice = True
+            Exit Function
+        End If
         tcpclnt2 = TcpListener23.AcceptTcpClient
 
 
@@ -399,7 +406,7 @@ SetupClientTCP:
             If IPArvigo = IPCheck Then
                 Try
 
-                    Dim Buffer As Integer
+                    Dim Buffer, count As Integer
 
                     Dim outStream As Byte() = System.Text.Encoding.ASCII.GetBytes(GetFW)
                     stream2.Write(outStream, 0, outStream.Length)
@@ -410,7 +417,7 @@ SetupClientTCP:
                     Thread.Sleep(500)
                     data = Nothing
                     If stream2.DataAvailable = True Then
-                        Buffer = stream2.Read(bytes, 0, bytes.Length)
+                        count = stream2.Read(bytes, 0, bytes.Length)
                         Buffer = 0
                         While Buffer < 100000
                             If bytes(Buffer) = 0 Or bytes(Buffer) = 1 Or bytes(Buffer) = 3 Or bytes(Buffer) = 255 Or bytes(Buffer) = 251 Then
@@ -419,7 +426,7 @@ SetupClientTCP:
                             Buffer = Buffer + 1
                         End While
                     End If
-                    data = System.Text.Encoding.ASCII.GetString(bytes, 0, Buffer)
+                    data = System.Text.Encoding.ASCII.GetString(bytes, 0, count)
                     AppendRichTextBoxes(RichTextBox1, data)
                     tcpclnt2.Close()
                     BWClient.CancelAsync()
@@ -508,8 +515,9 @@ SetupClientTCP:
         ' Draw the background of the ListBox control for each item.
         e.DrawBackground()
         If (e.State And Windows.Forms.DrawItemState.Selected) = Windows.Forms.DrawItemState.Selected Then
-            Dim myBrush As Brush = New SolidBrush(Color.FromArgb(0, 97, 125))
-            e.Graphics.FillRectangle(myBrush, e.Bounds)
+            Using myBrush As Brush = New SolidBrush(Color.FromArgb(0, 97, 125))
+                e.Graphics.FillRectangle(myBrush, e.Bounds)
+            End Using
         End If
 
         ' Draw the current item text
@@ -788,10 +796,9 @@ SetupClientTCP:
                         'Get PUP_IP
                         WrongAdapater = False
                         IPDSPchanged = True
-                        setnewDSPIP()
-                        ' Stored only after setnewDSPIP has run, so a later disconnect restores
-                        ' this value.
-                        IPDSPSetold = IPDSP
+                        ' Stored only when setnewDSPIP succeeded, so a later disconnect restores
+                        ' this value. After a failure the next connect reads the panel's own again.
+                        If setnewDSPIP() Then IPDSPSetold = IPDSP Else IPDSPchanged = False
                     Else
                         WrongAdapater = True
                     End If
@@ -817,8 +824,7 @@ SetupClientTCP:
                         'Get PUP_IP
                         WrongAdapater = False
                         IPDSPchanged = True
-                        setnewDSPIP()
-                        IPDSPSetold = IPDSP
+                        If setnewDSPIP() Then IPDSPSetold = IPDSP Else IPDSPchanged = False
                     Else
                         WrongAdapater = True
                     End If

@@ -4,6 +4,17 @@ Public Class ConnectionTests
     Public Sub Connect_OpensSetupModeOnThePanelCallingThisPC()
         Dim form As Main = Ui.OpenMain()
         Try
+            ' the panel can't be reached: the attempt ends with a message and can be repeated
+            Panel.Search(form)
+            Panel.Ip("route add unreachable 10.23.5.77/32")
+            Try
+                form.btnConnect.PerformClick()
+                Assert.True(Ui.WaitFor(Function() Ui.MessageSaying("An Error occured"), 40))
+                Assert.True(form.btnConnect.Enabled)
+            Finally
+                Panel.Ip("route del unreachable 10.23.5.77/32")
+            End Try
+
             Dim start As Integer = Panel.Log().Length
             Panel.Connect(form)
             Dim log As String = Panel.LogSince(start)
@@ -16,7 +27,7 @@ Public Class ConnectionTests
             Assert.True(form.btnIdentify.Enabled AndAlso form.btnGetSettings.Enabled AndAlso form.btnSendSettings.Enabled)
             Assert.True(form.gbFWVersion.Visible)
             Assert.False(form.MSNetworkSetup.Enabled)
-            Assert.Empty(Ui.Messages)
+            Assert.Single(Ui.Messages)
             Panel.Disconnect(form)
         Finally
             Ui.CloseMain(form)
@@ -31,6 +42,19 @@ Public Class ConnectionTests
             form.btnGetFWVersion.PerformClick()
             Assert.Equal("ARVIGOnano2Biamp=V1.07", form.tbFWVersion.Text.Trim())
             Assert.False(CBool(Ui.Field(form, "WrongDevice")))
+
+            ' the panel can't be reached: after the call that came before, the click waits for no
+            ' other one for ever (the listener is stopped after 30 s if it does)
+            Panel.Ip("route add unreachable 10.23.5.77/32")
+            Try
+                Using watchdog As New Threading.Timer(Sub(s) CType(Ui.Field(form, "TcpListener23"), Net.Sockets.TcpListener).Stop(), Nothing, 30000, Threading.Timeout.Infinite)
+                    form.btnGetFWVersion.PerformClick()
+                    form.btnGetFWVersion.PerformClick()
+                End Using
+                Assert.Equal("", form.tbFWVersion.Text)
+            Finally
+                Panel.Ip("route del unreachable 10.23.5.77/32")
+            End Try
             Panel.Disconnect(form)
         Finally
             Ui.CloseMain(form)
@@ -68,6 +92,21 @@ Public Class ConnectionTests
             Assert.False(form.btnDisconnect.Enabled OrElse form.btnIdentify.Enabled OrElse form.gbFWVersion.Visible)
             Assert.True(form.btnSearchArvigo.Enabled)
             Assert.False(CBool(Ui.Field(form, "Connected")))
+
+            ' another panel calls: nothing is closed, and Disconnect stays to be tried again
+            Panel.Connect(form)
+            Panel.Ip("-n tbx-panel addr add 10.23.5.78/24 dev tbx1")
+            Panel.Ip("-n tbx-panel route change 10.23.5.0/24 dev tbx1 src 10.23.5.78")
+            Try
+                form.btnDisconnect.PerformClick()
+                Assert.True(Ui.WaitFor(Function() Not form.BWDisconnect.IsBusy, 40))
+            Finally
+                Panel.Ip("-n tbx-panel route change 10.23.5.0/24 dev tbx1 src 10.23.5.77")
+                Panel.Ip("-n tbx-panel addr del 10.23.5.78/24 dev tbx1")
+            End Try
+            Assert.True(Ui.MessageSaying("reconfigure the ARVIGO with the IP 10.23.5.78!"))
+            Assert.True(form.btnDisconnect.Enabled)
+            Assert.False(form.btnConnect.Enabled)
         Finally
             Ui.CloseMain(form)
         End Try

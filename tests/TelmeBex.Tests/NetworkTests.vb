@@ -57,6 +57,15 @@ Public Class NetworkTests
             Assert.False(form.mtbIPxPicoNew.MaskCompleted)
             Assert.False(form.btnSetxPicoIP.Enabled)
 
+            ' cut short after the check, with no key coming up: nothing is sent, the port is free
+            Ui.Type(form.mtbIPxPicoNew, "010023005088")
+            form.mtbIPxPicoNew.Text = "010023005"
+            form.btnSetxPicoIP.PerformClick()
+            Assert.Equal(2, Ui.Messages.Count)
+            Assert.True(form.mtbIPxPicoNew.Enabled AndAlso form.btnGetDSPIP.Enabled)
+            Panel.Search(form)
+            Assert.StartsWith(old & " ", Assert.Single(form.lbARVIGO.Items.Cast(Of String)()))
+
             For Each address As String In {"10.23.5.88", old}
                 Ui.Type(form.mtbIPxPicoNew, String.Join(".", address.Split("."c).Select(Function(p) p.PadLeft(3, "0"c))))
                 Assert.True(form.btnSetxPicoIP.Enabled)

@@ -107,4 +107,12 @@ Friend Module Panel
         form.btnDisconnect.PerformClick()
         Assert.True(Ui.WaitFor(Function() form.btnConnect.Enabled AndAlso Not form.BWDisconnect.IsBusy, 40), "not disconnected")
     End Sub
+
+    ''' <summary>Runs ip(8) in this PC's network namespace ("-n tbx-panel ..." in the panel's).</summary>
+    Sub Ip(ByVal arguments As String)
+        Using run As Process = Process.Start(New ProcessStartInfo("ip", arguments) With {.UseShellExecute = False})
+            run.WaitForExit()
+            Assert.Equal(0, run.ExitCode)
+        End Using
+    End Sub
 End Module
