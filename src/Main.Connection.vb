@@ -551,7 +551,7 @@ SetupClientTCP:
     End Sub
 
     '--------------------------------------------------------  BGW Identify--------------------------
-    Private Sub TimerIdentify_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerIdentify.Tick, Timer1.Tick, Timer2.Tick
+    Private Sub TimerIdentify_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerIdentify.Tick, TimerSendSettings.Tick, TimerGetSettings.Tick
         time = time + 1
         pbProgressBar.Value = time
         ' Buttons are re-enabled only when the bar reaches 100, not when the worker completes.
@@ -767,17 +767,17 @@ SetupClientTCP:
 
     Private Sub BWGetIPDSP_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BWGetIPDSP.RunWorkerCompleted
         BWGetIPDSP.CancelAsync()
-        Timer3.Enabled = False
+        TimerDSPIP.Enabled = False
         pbProgressBar.Value = 0
         time = 0
 
     End Sub
 
-    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
+    Private Sub TimerDSPIP_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerDSPIP.Tick
         time = time + 1
         pbProgressBar.Value = time
         If pbProgressBar.Value = 100 Then
-            Timer3.Enabled = False
+            TimerDSPIP.Enabled = False
             pbProgressBar.Value = 0
             time = 0
         End If
@@ -854,7 +854,7 @@ SetupClientTCP:
         BWSetDSPIP.CancelAsync()
         mtbIPDSPNew.Text = ""
         tbIPDSPSet.Text = ""
-        Timer3.Enabled = False
+        TimerDSPIP.Enabled = False
         pbProgressBar.Value = 0
         time = 0
         ' The socket is shut down in both directions before Disconnect and Close, so pending sends

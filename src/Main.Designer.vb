@@ -30,8 +30,8 @@ Partial Class Main
     Friend WithEvents BWClientSend As System.ComponentModel.BackgroundWorker
     Friend WithEvents SSBottom As System.Windows.Forms.StatusStrip
     Friend WithEvents pbProgressBar As System.Windows.Forms.ToolStripProgressBar
-    Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents TimerSendSettings As System.Windows.Forms.Timer
+    Friend WithEvents TimerGetSettings As System.Windows.Forms.Timer
     Friend WithEvents gbGetIPDSP As System.Windows.Forms.GroupBox
     Friend WithEvents tbIPDSPSet As System.Windows.Forms.TextBox
     Friend WithEvents btnGetDSPIP As System.Windows.Forms.Button

@@ -48,8 +48,8 @@ Partial Public Class Main
         Me.BWClientSend = New System.ComponentModel.BackgroundWorker()
         Me.SSBottom = New System.Windows.Forms.StatusStrip()
         Me.pbProgressBar = New System.Windows.Forms.ToolStripProgressBar()
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.Timer2 = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerSendSettings = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerGetSettings = New System.Windows.Forms.Timer(Me.components)
         Me.MaskedTextBox1 = New System.Windows.Forms.MaskedTextBox()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.gbDSP = New System.Windows.Forms.GroupBox()
@@ -75,7 +75,7 @@ Partial Public Class Main
         Me.WieLange = New System.Windows.Forms.Timer(Me.components)
         Me.TextBox2 = New System.Windows.Forms.TextBox()
         Me.BWGetIPDSP = New System.ComponentModel.BackgroundWorker()
-        Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
+        Me.TimerDSPIP = New System.Windows.Forms.Timer(Me.components)
         Me.BWSetDSPIP = New System.ComponentModel.BackgroundWorker()
         Me.pbLogo1 = New System.Windows.Forms.PictureBox()
         Me.ShapeContainer1 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
@@ -544,13 +544,13 @@ Partial Public Class Main
         Me.pbProgressBar.Step = 1
         Me.pbProgressBar.Style = System.Windows.Forms.ProgressBarStyle.Continuous
         '
-        'Timer1
+        'TimerSendSettings
         '
-        Me.Timer1.Interval = 65
+        Me.TimerSendSettings.Interval = 65
         '
-        'Timer2
+        'TimerGetSettings
         '
-        Me.Timer2.Interval = 40
+        Me.TimerGetSettings.Interval = 40
         '
         'MaskedTextBox1
         '
@@ -768,9 +768,9 @@ Partial Public Class Main
         '
         Me.BWGetIPDSP.WorkerSupportsCancellation = True
         '
-        'Timer3
+        'TimerDSPIP
         '
-        Me.Timer3.Interval = 150
+        Me.TimerDSPIP.Interval = 150
         '
         'BWSetDSPIP
         '

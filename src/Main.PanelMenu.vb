@@ -528,7 +528,7 @@ E_NotValid:
     End Sub
 
     Private Sub btnGetDSPIP_Click(sender As System.Object, e As System.EventArgs) Handles btnGetDSPIP.Click
-        Timer3.Enabled = True
+        TimerDSPIP.Enabled = True
         BWGetIPDSP.RunWorkerAsync()
     End Sub
 
@@ -541,7 +541,7 @@ E_NotValid:
         AppendTextBoxes(tbTCPDSPSet, "")
         Application.DoEvents()
         btnSearchArvigo.Enabled = False
-        Timer3.Enabled = True
+        TimerDSPIP.Enabled = True
         BWSetDSPIP.RunWorkerAsync()
     End Sub
 
@@ -613,7 +613,7 @@ E_NotValid:
         btnIdentify.Enabled = False
 
         DeactivateButtons()
-        Timer2.Enabled = True
+        TimerGetSettings.Enabled = True
         BWClient.RunWorkerAsync()
     End Sub
 

@@ -704,7 +704,7 @@ Partial Public Class Main
         btnDisconnect.Enabled = False
         btnSearchArvigo.Enabled = False
         btnIdentify.Enabled = False
-        Timer1.Enabled = True
+        TimerSendSettings.Enabled = True
         BWClientSend.RunWorkerAsync()
     End Sub
 

@@ -13,7 +13,7 @@ Partial Class Main
     Friend WithEvents WieLange As System.Windows.Forms.Timer
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents BWGetIPDSP As System.ComponentModel.BackgroundWorker
-    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents TimerDSPIP As System.Windows.Forms.Timer
     Friend WithEvents BWSetDSPIP As System.ComponentModel.BackgroundWorker
     Friend WithEvents cbTCPDSP As System.Windows.Forms.ComboBox
     Friend WithEvents lbTCPDSPNew As System.Windows.Forms.Label

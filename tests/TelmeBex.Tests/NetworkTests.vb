@@ -105,7 +105,7 @@ Public Class NetworkTests
                 Ui.Type(form.mtbIPDSPNew, String.Join(".", address.Split("."c).Select(Function(p) p.PadLeft(3, "0"c))))
                 Assert.True(form.btnSetIPDSPnew.Enabled)
                 form.btnSetIPDSPnew.PerformClick()
-                Assert.True(Ui.WaitFor(Function() Not form.BWSetDSPIP.IsBusy AndAlso Not form.Timer3.Enabled, 30))
+                Assert.True(Ui.WaitFor(Function() Not form.BWSetDSPIP.IsBusy AndAlso Not form.TimerDSPIP.Enabled, 30))
                 Assert.Contains("remote host now " & address & ":1702", Panel.Log())
                 GetDSPInformation(form)
                 Assert.Equal(address, form.tbIPDSPSet.Text)
@@ -167,6 +167,6 @@ Public Class NetworkTests
 
     Private Sub GetDSPInformation(ByVal form As Main)
         form.btnGetDSPIP.PerformClick()
-        Assert.True(Ui.WaitFor(Function() Not form.BWGetIPDSP.IsBusy AndAlso Not form.Timer3.Enabled, 30))
+        Assert.True(Ui.WaitFor(Function() Not form.BWGetIPDSP.IsBusy AndAlso Not form.TimerDSPIP.Enabled, 30))
     End Sub
 End Class
