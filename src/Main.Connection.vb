@@ -219,7 +219,7 @@ Partial Public Class Main
                         ' decoded.
                         count = stream23.Read(bytes, 0, bytes.Length)
                         Buffer = 0
-                        While Buffer < 100000
+                        While Buffer < bytes.Length
                             ' Bytes 0, 1, 3, 255 and 251 become spaces so they don't show up as
                             ' control characters in the log text.
                             If bytes(Buffer) = 0 Or bytes(Buffer) = 1 Or bytes(Buffer) = 3 Or bytes(Buffer) = 255 Or bytes(Buffer) = 251 Then
@@ -371,9 +371,8 @@ SetupClientTCP:
     ''' set. Callers read WrongDevice rather than the Boolean result.
     ''' </summary>
     Public Function GetFWVersion() As Boolean
-        Dim ListenPort As Integer = 10007
-        ' bytes(99999) holds 100000 elements, indices 0 to 99999, which matches the scan bound of
-        ' 100000 below.
+        ' bytes(99999) holds 100000 elements, indices 0 to 99999, and the scan below covers them
+        ' all.
         Dim bytes(99999) As Byte
         Dim data As String = Nothing
 
@@ -419,7 +418,7 @@ SetupClientTCP:
                     If stream2.DataAvailable = True Then
                         count = stream2.Read(bytes, 0, bytes.Length)
                         Buffer = 0
-                        While Buffer < 100000
+                        While Buffer < bytes.Length
                             If bytes(Buffer) = 0 Or bytes(Buffer) = 1 Or bytes(Buffer) = 3 Or bytes(Buffer) = 255 Or bytes(Buffer) = 251 Then
                                 bytes(Buffer) = 32
                             End If
@@ -500,8 +499,8 @@ SetupClientTCP:
 
             End If
         Next
-        Dim telefon() As String = Split(TempIP.ToString, vbCr)
-        lbNetworkAdapter.Items.AddRange(telefon)
+        Dim adapterIPs() As String = Split(TempIP, vbCr)
+        lbNetworkAdapter.Items.AddRange(adapterIPs)
         I = lbNetworkAdapter.Items.Count - 1
         ' Selecting the empty item raises SelectedIndexChanged with IP = "", which exits there
         ' without enabling Connect.
@@ -875,7 +874,6 @@ SetupClientTCP:
     Public Class MyRenderer
         Inherits ToolStripProfessionalRenderer
         Protected Overrides Sub OnRenderMenuItemBackground(ByVal e As ToolStripItemRenderEventArgs)
-            Dim c As Long = RGB(0, 97, 125)
             Dim rc As New Rectangle(Point.Empty, e.Item.Size)
             ' Selected and unselected items use the same colour, so a menu item's background never
             ' changes on hover.

@@ -7,15 +7,13 @@ Partial Public Class Main
 
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim formSize As Size
         ' If the form is larger than the screen's working area in either direction, it is resized
         ' to exactly the working area and scrolls, so controls beyond the edge stay reachable.
         ' Both sides are set, so a 1024 x 900 form on a 1366 x 728 working area becomes 1366 x
         ' 728, wider than before.
         Dim r As Rectangle = My.Computer.Screen.WorkingArea
         If (r.Width < Me.Width OrElse r.Height < Me.Height) Then
-            formSize = New Size(r.Width, r.Height)
-            Me.Size = formSize
+            Me.Size = New Size(r.Width, r.Height)
             Me.AutoScroll = True
         Else
             Me.AutoScroll = False
@@ -31,11 +29,8 @@ Partial Public Class Main
 
         ' Both group boxes sit at the same spot and overlay each other. Pages are switched only by
         ' toggling Visible, so exactly one of them should be visible at a time.
-        Dim l As Point = New Point(12, 137)
-
-        Dim k As Point = New Point(12, 137)
-        gbARVIGOSetup.Location = l
-        gbNetworkSetup.Location = k
+        gbARVIGOSetup.Location = New Point(12, 137)
+        gbNetworkSetup.Location = New Point(12, 137)
         gbARVIGOSetup.Visible = True
         gbNetworkSetup.Visible = False
 

@@ -18,9 +18,7 @@ Partial Public Class Main
     ''' by the index and "]". For example, index 2 gives LEDCmd &amp; "2]" and labels LEDs 9 to 12.
     ''' </summary>
     Private Sub cbLEDBlock_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbLEDBlock.SelectedIndexChanged
-        Dim NexiaSystemstr As String
-        NexiaSystemstr = cbLEDBlock.SelectedIndex.ToString
-        LEDBlockSet = LEDCmd + NexiaSystemstr + "]"
+        LEDBlockSet = LEDCmd + cbLEDBlock.SelectedIndex.ToString + "]"
 
         Select Case cbLEDBlock.SelectedIndex
             Case 0
@@ -144,15 +142,12 @@ E_NotValid:
     Function IPmodify(ByVal IPaddress As String) As String
         Dim Strings(3) As String
         Dim Numbers(3) As Integer
-        Dim Temp As String
         Strings = Split(IPaddress, ".", , CompareMethod.Binary)
 
         For Indexcount As Integer = 0 To 3
             Numbers(Indexcount) = Strings(Indexcount)
         Next
-        Temp = Convert.ToString(Numbers(0)) & "." & Convert.ToString(Numbers(1)) & "." & Convert.ToString(Numbers(2)) & "." & Convert.ToString(Numbers(3))
-
-        Return Temp
+        Return Convert.ToString(Numbers(0)) & "." & Convert.ToString(Numbers(1)) & "." & Convert.ToString(Numbers(2)) & "." & Convert.ToString(Numbers(3))
     End Function
 
     ''' <summary>
@@ -574,15 +569,10 @@ E_NotValid:
     ''' does a bad address or port text from Parse or CInt.
     ''' </summary>
     Sub Connect(ByVal IP As String, ByVal Port As String)
-        Dim numIP As String = ""
-        Dim numPort As String = ""
-        numIP = IP
-        numPort = Port
-        Dim receiveMessage As String = String.Empty
         Dim counter As Integer = 0
         Do While True
-            remoteIPAddress = System.Net.IPAddress.Parse(numIP.Trim)
-            ep = New System.Net.IPEndPoint(remoteIPAddress, CInt(numPort.Trim))
+            remoteIPAddress = System.Net.IPAddress.Parse(IP.Trim)
+            ep = New System.Net.IPEndPoint(remoteIPAddress, CInt(Port.Trim))
             tnSocket = New System.Net.Sockets.Socket(AddressFamily.InterNetwork, SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
             ' Every Receive asks for ReceiveBufferSize bytes, and the cleanup loops write up to
             ' index 10000. inStream must therefore hold at least 10001 elements before any drain
@@ -623,7 +613,6 @@ E_NotValid:
     ''' loop wait for the panel's next connection.
     ''' </summary>
     Private Sub BWClient_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BWClient.DoWork
-        Dim port As Int32 = 10007
         Dim bytes(99999) As Byte
         Dim data As String = Nothing
         Dim client As System.Net.Sockets.TcpClient
@@ -662,7 +651,7 @@ E_NotValid:
                     Thread.Sleep(500)
                     data = Nothing
                     Dim i As Int32 = stream.Read(bytes, 0, bytes.Length)
-                    For j As Int32 = 0 To 99999
+                    For j As Int32 = 0 To bytes.Length - 1
                         If (bytes(j) = 0 Or bytes(j) = 1 Or bytes(j) = 3 Or bytes(j) = 255 Or bytes(j) = 251) Then bytes(j) = 32
                     Next
                     data = System.Text.Encoding.ASCII.GetString(bytes, 0, i)

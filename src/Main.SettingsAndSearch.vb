@@ -136,8 +136,6 @@ Partial Public Class Main
     End Sub
 
     Private Sub FaderBlock(ByVal Value As String)
-        If Value = "-49" Then
-        End If
         ' A value outside "0" to "9" leaves BlockNr at 0, so it selects the first item.
         Dim BlockNr As Integer
 
@@ -192,8 +190,6 @@ Partial Public Class Main
 
     End Sub
     Private Sub ButtonBlock(ByVal Value As String)
-        If Value = "-49" Then
-        End If
         ' A value outside "0" to "9" selects the first item.
         Dim BlockNr As Integer
         If Value = "0" Then
@@ -237,8 +233,6 @@ Partial Public Class Main
         AppendComboBoxes(cbButtonBlock, BlockNr)
     End Sub
     Private Sub LEDBlock(ByVal Value As String)
-        If Value = "-49" Then
-        End If
         ' A value outside "0" to "9" selects the first item.
         Dim BlockNr As Integer
         If Value = "0" Then
@@ -281,9 +275,6 @@ Partial Public Class Main
         AppendComboBoxes(cbLEDBlock, BlockNr)
     End Sub
     Private Sub DSPSystem(ByVal Value As String)
-        If Value = "-49" Then
-
-        End If
         ' "0" selects index 0 in cbBiampDSP and leaves cbNexiaSystem unchanged. Any other value
         ' selects index 1 there, then maps "1" to "4" to Nexia index 0 to 3. An unmatched value
         ' keeps BlockNr at 1.
@@ -431,22 +422,15 @@ Partial Public Class Main
     End Sub
     Sub SearchArvigo()
         btnSearchArvigo.Enabled = False
-        Dim firstStart As Boolean = True
         If Multinetwork = True Then
-            If firstStart = True Then
-                ' Multinetwork binds to the chosen local address. Otherwise the socket listens on
-                ' all interfaces. The constructor throws SocketException if port 30718 is already
-                ' bound.
-                receivePoint = New IPEndPoint(IPAddress.Parse(IP), 30718)
-                client = New UdpClient(receivePoint)
-                firstStart = False
-            End If
+            ' Multinetwork binds to the chosen local address. Otherwise the socket listens on
+            ' all interfaces. The constructor throws SocketException if port 30718 is already
+            ' bound.
+            receivePoint = New IPEndPoint(IPAddress.Parse(IP), 30718)
+            client = New UdpClient(receivePoint)
         Else
-            If firstStart = True Then
-                receivePoint = New IPEndPoint(IPAddress.Any, 30718)
-                client = New UdpClient(30718)
-                firstStart = False
-            End If
+            receivePoint = New IPEndPoint(IPAddress.Any, 30718)
+            client = New UdpClient(30718)
         End If
 
         Dim send As Byte()
@@ -486,11 +470,11 @@ Partial Public Class Main
                     XpicoanDevices = XpicoanDevices + 1
                     i = XpicoanDevices
                     HexArray(0) = Hex(receive(24))
-                    HexArray(1) = Hex(receive(25)).ToString
-                    HexArray(2) = Hex(receive(26)).ToString
-                    HexArray(3) = Hex(receive(27)).ToString
-                    HexArray(4) = Hex(receive(28)).ToString
-                    HexArray(5) = Hex(receive(29)).ToString
+                    HexArray(1) = Hex(receive(25))
+                    HexArray(2) = Hex(receive(26))
+                    HexArray(3) = Hex(receive(27))
+                    HexArray(4) = Hex(receive(28))
+                    HexArray(5) = Hex(receive(29))
                     ' Octets 2 to 6 are padded to two hex digits. btnSetxPicoIP_Click relies on
                     ' the last five characters being "hh:hh".
                     If HexArray(1).Length < 2 Then
@@ -584,7 +568,7 @@ Partial Public Class Main
         Dim ERIPArray, ERMACArray As String
         Dim IPnewArray(), MACArray() As String
         Dim ERIP1, ERIP2, ERIP3, ERIP4 As Integer
-        Dim IP1, IP2 As Integer
+        Dim MAC1, MAC2 As Integer
         Dim NewIP1Byte, NewIP2Byte, NewIP3Byte, NewIP4Byte, MACByte As Byte
         Dim MACByte1 As Byte
         ERIPArray = mtbIPxPicoNew.Text
@@ -604,15 +588,15 @@ Partial Public Class Main
             ERIP3 = Convert.ToInt32(IPnewArray(2))
             ERIP4 = Convert.ToInt32(IPnewArray(3))
 
-            IP1 = Convert.ToInt32(MACArray(0), 16)
-            IP2 = Convert.ToInt32(MACArray(1), 16)
+            MAC1 = Convert.ToInt32(MACArray(0), 16)
+            MAC2 = Convert.ToInt32(MACArray(1), 16)
 
             NewIP1Byte = Convert.ToByte(ERIP1)
             NewIP2Byte = Convert.ToByte(ERIP2)
             NewIP3Byte = Convert.ToByte(ERIP3)
             NewIP4Byte = Convert.ToByte(ERIP4)
-            MACByte = Convert.ToByte(IP1)
-            MACByte1 = Convert.ToByte(IP2)
+            MACByte = Convert.ToByte(MAC1)
+            MACByte1 = Convert.ToByte(MAC2)
         Catch ex As Exception
             ' Nothing is sent. The port is freed for the next search and the page is set back as
             ' after a completed change.
